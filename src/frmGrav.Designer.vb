@@ -1,0 +1,134 @@
+Partial Class frmGrav
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.Container
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAbout As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton6 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents mnuScrn1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuScrn2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuScrn3 As System.Windows.Forms.MenuItem
+    Friend WithEvents picMain As System.Windows.Forms.PictureBox
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents InputPanel1 As Microsoft.WindowsCE.Forms.InputPanel
+    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+    Friend WithEvents imgTools As System.Windows.Forms.ImageList
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.picMain = New System.Windows.Forms.PictureBox
+        Me.InputPanel1 = New Microsoft.WindowsCE.Forms.InputPanel
+        Me.ToolBar1 = New System.Windows.Forms.ToolBar
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton5 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton6 = New System.Windows.Forms.ToolBarButton
+        Me.imgTools = New System.Windows.Forms.ImageList
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuScrn1 = New System.Windows.Forms.MenuItem
+        Me.mnuScrn2 = New System.Windows.Forms.MenuItem
+        Me.mnuScrn3 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.mnuHelp = New System.Windows.Forms.MenuItem
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.mnuAbout = New System.Windows.Forms.MenuItem
+        '
+        'picMain
+        '
+        Me.picMain.Size = New System.Drawing.Size(240, 268)
+        '
+        'ToolBar1
+        '
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton1)
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton2)
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton3)
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton4)
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
+        Me.ToolBar1.ImageList = Me.imgTools
+        '
+        'ToolBarButton2
+        '
+        Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'imgTools
+        '
+        Me.imgTools.ImageSize = New System.Drawing.Size(16, 16)
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.MenuItems.Add(Me.MenuItem1)
+        Me.MainMenu1.MenuItems.Add(Me.MenuItem2)
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.MenuItems.Add(Me.mnuScrn1)
+        Me.MenuItem1.MenuItems.Add(Me.mnuScrn2)
+        Me.MenuItem1.MenuItems.Add(Me.mnuScrn3)
+        Me.MenuItem1.Text = "View"
+        '
+        'mnuScrn1
+        '
+        Me.mnuScrn1.Text = "1. Law of Gravity"
+        '
+        'mnuScrn2
+        '
+        Me.mnuScrn2.Text = "2. Kepler's Laws"
+        '
+        'mnuScrn3
+        '
+        Me.mnuScrn3.Text = "3. Gravitational Potential"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.MenuItems.Add(Me.mnuHelp)
+        Me.MenuItem2.MenuItems.Add(Me.MenuItem4)
+        Me.MenuItem2.MenuItems.Add(Me.mnuAbout)
+        Me.MenuItem2.Text = "Help"
+        '
+        'mnuHelp
+        '
+        Me.mnuHelp.Text = "Help"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Text = "-"
+        '
+        'mnuAbout
+        '
+        Me.mnuAbout.Text = "About"
+        '
+        'frmGrav
+        '
+        Me.ClientSize = New System.Drawing.Size(250, 296)
+        Me.Controls.Add(Me.picMain)
+        Me.Controls.Add(Me.ToolBar1)
+        Me.Menu = Me.MainMenu1
+        Me.Text = "PhysicsRef"
+
+    End Sub
+
+#End Region
+
+End Class
