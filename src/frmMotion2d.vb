@@ -417,37 +417,37 @@ Public Class frmMotion2d
             ' The vertical arrow is drawn one pixel per m/s, not with the plot scale, and is
             ' doubled one pixel apart to make it two pixels wide. A negative Vy points the arrow
             ' down.
-            objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1, rctSprite.X + 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy)
-            objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1, rctSprite.X + 2, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy)
+            objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy))
+            objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy))
 
             ' This reduces to Abs(Vy). Heads are drawn only on shafts longer than 3 px. For a
             ' downward arrow the head lines go up from the tip, back along the shaft.
             If Abs((rctSprite.Y + 1) - (rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy)) > 3 Then
 
                 If ProjectilePoints(PointNum).Vy < 0 Then
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3)
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X - 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3)
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X + 3, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3)
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X + 4, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3)
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X - 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 3, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 4, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
                 Else
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3)
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X - 1, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3)
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X + 3, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3)
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy, rctSprite.X + 4, rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3)
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X - 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 3, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 4, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
                 End If
 
             End If
 
             ' The horizontal arrow is also one pixel per m/s, so 50 m/s at 45 degrees draws about
             ' 35 px regardless of the plot scale.
-            objScreenBack.DrawLine(penRed, rctSprite.X + 1, rctSprite.Y + 1, rctSprite.X + ProjectilePoints(PointNum).Vx, rctSprite.Y + 1)
-            objScreenBack.DrawLine(penRed, rctSprite.X + 1, rctSprite.Y + 2, rctSprite.X + ProjectilePoints(PointNum).Vx, rctSprite.Y + 2)
+            objScreenBack.DrawLine(penRed, rctSprite.X + 1, rctSprite.Y + 1, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 1)
+            objScreenBack.DrawLine(penRed, rctSprite.X + 1, rctSprite.Y + 2, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 2)
 
             If Abs((rctSprite.X + 1) - (rctSprite.X) + ProjectilePoints(PointNum).Vx) > 2 Then
-                objScreenBack.DrawLine(penRed, rctSprite.X + ProjectilePoints(PointNum).Vx, rctSprite.Y + 1, rctSprite.X + ProjectilePoints(PointNum).Vx - 3, rctSprite.Y + 1 - 1)
-                objScreenBack.DrawLine(penRed, rctSprite.X + ProjectilePoints(PointNum).Vx, rctSprite.Y + 1, rctSprite.X + ProjectilePoints(PointNum).Vx - 3, rctSprite.Y + 1 - 2)
-                objScreenBack.DrawLine(penRed, rctSprite.X + ProjectilePoints(PointNum).Vx, rctSprite.Y + 2, rctSprite.X + ProjectilePoints(PointNum).Vx - 3, rctSprite.Y + 1 + 2)
-                objScreenBack.DrawLine(penRed, rctSprite.X + ProjectilePoints(PointNum).Vx, rctSprite.Y + 2, rctSprite.X + ProjectilePoints(PointNum).Vx - 3, rctSprite.Y + 1 + 3)
+                objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 1, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 - 1)
+                objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 1, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 - 2)
+                objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 2, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 + 2)
+                objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 2, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 + 3)
             End If
 
             objScreenBack.DrawImage(bmpDot, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)

@@ -158,9 +158,9 @@ Public Class frmOsc
 
         ' The marks are at -A, 0 and +A around the equilibrium line, shifted down 14 pixels. Each
         ' label is 7 pixels above its mark.
-        objScreenBack.DrawLine(BlackPen, 50, dblEquilibrium - dblAmplitude + 2 * 7, 50 + 14 + 1, dblEquilibrium - dblAmplitude + 2 * 7)
+        objScreenBack.DrawLine(BlackPen, 50, CInt(dblEquilibrium - dblAmplitude + 2 * 7), 50 + 14 + 1, CInt(dblEquilibrium - dblAmplitude + 2 * 7))
         objScreenBack.DrawLine(BlackPen, 50, dblEquilibrium + 2 * 7, 50 + 14 + 1, dblEquilibrium + 2 * 7)
-        objScreenBack.DrawLine(BlackPen, 50, dblEquilibrium + dblAmplitude + 2 * 7, 50 + 14 + 1, dblEquilibrium + dblAmplitude + 2 * 7)
+        objScreenBack.DrawLine(BlackPen, 50, CInt(dblEquilibrium + dblAmplitude + 2 * 7), 50 + 14 + 1, CInt(dblEquilibrium + dblAmplitude + 2 * 7))
         objScreenBack.DrawString("-A", myFont, BlackBrush, 50 + 2 * 10, dblEquilibrium - dblAmplitude + 7)
         objScreenBack.DrawString(" 0", myFont, BlackBrush, 50 + 2 * 10, dblEquilibrium + 7)
         objScreenBack.DrawString("+A", myFont, BlackBrush, 50 + 2 * 10, dblEquilibrium + dblAmplitude + 7)

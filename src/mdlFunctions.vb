@@ -453,7 +453,7 @@ Public Function GetLocaleInfo(ByVal Locale As Int32, _
     ''' </summary>
     Public Function GetCurrentPath() As String
 
-        GetCurrentPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+        GetCurrentPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
     End Function
 
