@@ -77,6 +77,7 @@ Partial Class frmFluids
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         Me.ClientSize = New System.Drawing.Size(266, 320)
         Me.Controls.Add(Me.picMain)

@@ -67,6 +67,7 @@ Partial Class frmGrav
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         '
         'ToolBarButton2
         '

@@ -95,6 +95,7 @@ Partial Class frmMomentum
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         Me.picMain.Size = New System.Drawing.Size(240, 268)
         Me.Timer1.Interval = 200

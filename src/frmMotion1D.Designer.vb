@@ -70,6 +70,7 @@ Partial Class frmMotion1D
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton4)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         '
         'ToolBarButton2
         '

@@ -85,6 +85,7 @@ Partial Class frmMotion2d
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton7)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         '
         'ToolBarButton2
         '

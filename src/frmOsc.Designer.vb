@@ -73,6 +73,7 @@ Partial Class frmOsc
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton4)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         '
         'MainMenu1

@@ -95,6 +95,7 @@ Partial Class frmSIunits
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         Me.VScroll.Location = New System.Drawing.Point(224, 0)
         Me.VScroll.Maximum = 91

@@ -88,6 +88,7 @@ Partial Class frmWork
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton5)
         Me.ToolBar1.Buttons.Add(Me.ToolBarButton6)
         Me.ToolBar1.ImageList = Me.imgTools
+        Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
         Me.imgTools.ImageSize = New System.Drawing.Size(16, 16)
         Me.btnCalc.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
