@@ -48,6 +48,14 @@ Module Ui
         Return Answering(Sub() StartForm.Show())
     End Function
 
+    ''' <summary>A form's Friend control or Private field, by name.</summary>
+    Public Function Member(ByVal frm As Object, ByVal name As String) As Object
+        Const Flags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim prop = frm.GetType().GetProperty(name, Flags)
+        If prop IsNot Nothing Then Return prop.GetValue(frm)
+        Return frm.GetType().GetField(name, Flags).GetValue(frm)
+    End Function
+
     Private Sub Raise(ByVal target As Object, ByVal method As String, ByVal args As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {args})
     End Sub
