@@ -913,13 +913,14 @@ Public Class frmMotion2d
 
             End If
 
-            ' Reset stops the timer and shows the first point. Because PlotCounter is then 0, the
-            ' next play recomputes the flight from the current angle and speed.
+            ' Reset stops the timer and shows the first point, or the empty graph before any
+            ' flight was computed. Because PlotCounter is then 0, the next play recomputes the
+            ' flight from the current angle and speed.
             If e.X > 197 And e.X < 217 And e.Y > 239 And e.Y < 261 Then
 
                 Timer1.Enabled = False
                 PlotCounter = 0
-                picMain.Image = GraphicsDrawBackgroundAndSpriteProjDemo(0)
+                picMain.Image = GraphicsDrawBackgroundAndSpriteProjDemo(IIf(PlotMax = 0, -1, 0))
 
 
             End If
