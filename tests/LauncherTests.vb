@@ -32,6 +32,47 @@ Public Class LauncherTests
         Next
     End Sub
 
+    ''' <summary>Each View menu entry and each toolbar page button draws its page.</summary>
+    <Theory>
+    <InlineData(GetType(frmMotionLaws))>
+    <InlineData(GetType(frmMotion1D))>
+    <InlineData(GetType(frmMotion2d))>
+    <InlineData(GetType(frmCircular))>
+    <InlineData(GetType(frmWork))>
+    <InlineData(GetType(frmCons))>
+    <InlineData(GetType(frmMomentum))>
+    <InlineData(GetType(frmOsc))>
+    <InlineData(GetType(frmGrav))>
+    <InlineData(GetType(frmFluids))>
+    <InlineData(GetType(frmWaves))>
+    <InlineData(GetType(frmSIunits))>
+    Public Sub EachPageShowsThroughTheViewMenuAndTheToolbar(ByVal topic As Type)
+        Launch()
+        SubForm = 1
+        Dim frm = DirectCast(Activator.CreateInstance(topic), Form)
+        frm.Show()
+        Dim pic = DirectCast(Member(frm, "picMain"), PictureBox)
+        Dim bar = DirectCast(Member(frm, "ToolBar1"), ToolBar)
+        Dim pages = frm.Menu.MenuItems(0).MenuItems.Cast(Of MenuItem).Where(Function(m) m.Text <> "-").ToList()
+        Dim shows = Sub(showPage As Action)
+                        pic.Image = Nothing
+                        showPage()
+                        If pic.Image Is Nothing Then Tick(DirectCast(Member(frm, "Timer1"), Timer))
+                        Assert.NotNull(pic.Image)
+                    End Sub
+
+        For Each page In pages
+            shows(Sub() page.PerformClick())
+        Next
+        ' The page buttons are those after Back that carry an icon.
+        Dim buttons = Enumerable.Range(1, bar.Buttons.Count - 1).Where(Function(i) bar.Buttons(i).ImageIndex >= 0).ToList()
+        Assert.Equal(pages.Count, buttons.Count)
+        For Each button In buttons
+            shows(Sub() Press(bar, button))
+        Next
+        frm.Close()
+    End Sub
+
     <Fact>
     Public Sub LauncherDrawsAnAnimationFrame()
         Launch()

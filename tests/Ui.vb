@@ -41,7 +41,9 @@ Module Ui
 
     ''' <summary>Starts the program as mdlInitial.main does, with this owner name (Nothing for none) and no Reg.dat.</summary>
     Public Function Launch(Optional ByVal ownerName As String = Nothing) As List(Of String)
-        If StartForm IsNot Nothing Then StartForm.Dispose()
+        For Each leftOver As Form In Application.OpenForms.Cast(Of Form).ToList()
+            leftOver.Dispose()
+        Next
         Environment.SetEnvironmentVariable("OWNER_NAME", ownerName)
         File.Delete(Path.Combine(GetCurrentPath(), "Reg.dat"))
         StartForm = New Launcher
