@@ -1,9 +1,6 @@
 ''' <summary>Circular motion, a locked module: opened directly, behind the demo check.</summary>
 Public Class CircularTests
 
-    Private Const Blank As String = "Calculation Error|There must be one blank entry box."
-    Private Const NotNumeric As String = "Calculation Error|One or more fields contain non-numeric entries."
-
     Private Shared Function Page(ByVal n As Integer) As frmCircular
         Launch()
         Return Open(Of frmCircular)(n)

@@ -1,9 +1,6 @@
 ''' <summary>1D motion, a locked module: opened directly, behind the demo check.</summary>
 Public Class Motion1DTests
 
-    Private Const Blank As String = "Calculation Error|There must be one blank entry box."
-    Private Const NotNumeric As String = "Calculation Error|One or more fields contain non-numeric entries."
-
     ''' <summary>Opens the kinematics page with equation n picked by tapping its dot.</summary>
     Private Shared Function Equation(ByVal n As Integer) As frmMotion1D
         Launch()

@@ -1,8 +1,5 @@
 Public Class Motion2dTests
 
-    Private Const Blank As String = "Calculation Error|There must be one blank entry box."
-    Private Const NotNumeric As String = "Calculation Error|One or more fields contain non-numeric entries."
-
     Private Shared Function Page(ByVal n As Integer) As frmMotion2d
         Launch()
         Return Open(Of frmMotion2d)(n)

@@ -69,7 +69,7 @@ Public Class SIunitsTests
         Assert.Equal(4, frm.txtValue.MaxLength)
 
         Dim shown = Answering(Sub() Convert(frm, "1a", 0, 1))
-        Assert.Equal({"Calculation Error|One or more fields contain non-numeric entries."}, shown)
+        Assert.Equal({NotNumeric}, shown)
         frm.btnClear.PerformClick()
         Assert.Equal("", frm.txtResult.Text & frm.txtValue.Text)
         frm.Close()

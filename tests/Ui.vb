@@ -9,6 +9,10 @@ Imports System.Reflection
 ''' </summary>
 Module Ui
 
+    ''' <summary>The solvers' two checks, as Answering records them.</summary>
+    Public Const Blank As String = "Calculation Error|There must be one blank entry box."
+    Public Const NotNumeric As String = "Calculation Error|One or more fields contain non-numeric entries."
+
     ''' <summary>
     ''' Runs the step while a timer answers the modal windows it opens: each message box is recorded
     ''' as "title|text" and closed; any other modal form is handed to onDialog, which closes it.

@@ -39,11 +39,11 @@ Public Class WorkTests
     <Fact>
     Public Sub SolversNeedOneBlankBoxAndNumbers()
         Dim frm = Page(3)
-        Assert.Equal({"Calculation Error|There must be one blank entry box."}, Answering(Sub() frm.btnCalc.PerformClick()))
+        Assert.Equal({Blank}, Answering(Sub() frm.btnCalc.PerformClick()))
 
         frm.txtForce.Text = "2"
         frm.txtTheta.Text = "x"
-        Assert.Equal({"Calculation Error|One or more fields contain non-numeric entries."}, Answering(Sub() frm.btnCalc.PerformClick()))
+        Assert.Equal({NotNumeric}, Answering(Sub() frm.btnCalc.PerformClick()))
         frm.Close()
     End Sub
 
