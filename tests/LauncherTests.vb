@@ -21,9 +21,7 @@ Public Class LauncherTests
     Public Sub EachTopicOpensOnEachPageWithAPicture(ByVal topic As Type, ByVal pages As Integer)
         Launch()
         For page As Integer = 1 To pages
-            SubForm = page
-            Dim frm = DirectCast(Activator.CreateInstance(topic), Form)
-            frm.Show()
+            Dim frm = Open(topic, page)
             Dim pic = DirectCast(Member(frm, "picMain"), PictureBox)
             ' The circular demo draws its first frame on its first timer tick.
             If pic.Image Is Nothing Then Tick(DirectCast(Member(frm, "Timer1"), Timer))
@@ -48,9 +46,7 @@ Public Class LauncherTests
     <InlineData(GetType(frmSIunits))>
     Public Sub EachPageShowsThroughTheViewMenuAndTheToolbar(ByVal topic As Type)
         Launch()
-        SubForm = 1
-        Dim frm = DirectCast(Activator.CreateInstance(topic), Form)
-        frm.Show()
+        Dim frm = Open(topic, 1)
         Dim pic = DirectCast(Member(frm, "picMain"), PictureBox)
         Dim bar = DirectCast(Member(frm, "ToolBar1"), ToolBar)
         Dim pages = frm.Menu.MenuItems(0).MenuItems.Cast(Of MenuItem).Where(Function(m) m.Text <> "-").ToList()

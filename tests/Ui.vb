@@ -81,11 +81,15 @@ Module Ui
     End Sub
 
     ''' <summary>Opens a topic form as the launcher does: SubForm first, then Show.</summary>
-    Public Function Open(Of T As {Form, New})(ByVal page As Integer) As T
+    Public Function Open(ByVal topic As Type, ByVal page As Integer) As Form
         SubForm = page
-        Dim frm As New T
+        Dim frm = DirectCast(Activator.CreateInstance(topic), Form)
         frm.Show()
         Return frm
+    End Function
+
+    Public Function Open(Of T As Form)(ByVal page As Integer) As T
+        Return DirectCast(Open(GetType(T), page), T)
     End Function
 
 End Module
