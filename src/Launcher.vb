@@ -240,6 +240,8 @@ Public Class Launcher
 
 		' The frame is composed off-screen and copied to the display bitmap in one call.
 		objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+		objScreenBack.Dispose()
+		objDisplay.Dispose()
 
 		' Every call returns the same bitmap instance, which is also picMain.Image. It is disposed
 		' only in GraphicsDisposeAll.
@@ -252,6 +254,7 @@ Public Class Launcher
 	''' Timer1 first so no tick draws on disposed bitmaps.
 	''' </summary>
 	Public Function GraphicsDisposeAll()
+		atrImage.Dispose()
 		atrImage = Nothing
 		objDisplayBitmap.Dispose()
 		objScreenBackBitmap.Dispose()
@@ -261,8 +264,11 @@ Public Class Launcher
 		rctSprite = Nothing
 		objDisplay = Nothing
 		objScreenBack = Nothing
+		yellowPen.Dispose()
 		yellowPen = Nothing
+		myBrush.Dispose()
 		myBrush = Nothing
+		myFont.Dispose()
 		myFont = Nothing
 	End Function
 

@@ -152,6 +152,8 @@ Partial Public Class frmCircular
 
         'Paste background and top layer image
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -178,6 +180,8 @@ Partial Public Class frmCircular
 
         'Paste background and top layer image
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -297,6 +301,8 @@ Partial Public Class frmCircular
 
         'Paste background and top layer image (top layer image overwrites background image - reduces unwanted plotted points)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -309,6 +315,7 @@ Partial Public Class frmCircular
     Function GraphicsDisposeAll()
 
         'Graphics
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()
@@ -320,10 +327,13 @@ Partial Public Class frmCircular
         bmpDot.Dispose()
 
         'Pens
+        BlackPen.Dispose()
         BlackPen = Nothing
 
         ' brushes
+        BlueBrush.Dispose()
         BlueBrush = Nothing
+        RedBrush.Dispose()
         RedBrush = Nothing
 
         'Rectangles and Coordinates
@@ -597,6 +607,7 @@ Partial Public Class frmCircular
         InputPanel1.Enabled = False
 
         CirclePointNumber = 1
+        If Timer2.Enabled = True Then Timer2.Enabled = False
         Timer1.Enabled = True
 
     End Sub

@@ -57,6 +57,8 @@ Public Class frmCons
         ' The same objDisplayBitmap is returned on every call, so picMain always holds this one
         ' object.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
     Public Function GraphicsDrawBackgroundAndbmpScrn2() As Image
@@ -69,6 +71,8 @@ Public Class frmCons
         rctSprite.Height = bmpScrn2.Height
         objScreenBack.DrawImage(bmpScrn2, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -82,6 +86,8 @@ Public Class frmCons
         rctSprite.Height = bmpScrn3.Height
         objScreenBack.DrawImage(bmpScrn3, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -95,6 +101,8 @@ Public Class frmCons
         rctSprite.Height = bmpScrn4.Height
         objScreenBack.DrawImage(bmpScrn4, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -103,6 +111,7 @@ Public Class frmCons
     ''' Closing, and no draw function may run after it.
     ''' </summary>
     Public Function GraphicsDisposeAll()
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()

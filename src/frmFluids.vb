@@ -81,6 +81,8 @@ Partial Public Class frmFluids
         ' Only the finished composite is copied to the returned bitmap, so it never holds a
         ' half-drawn frame.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -103,6 +105,8 @@ Partial Public Class frmFluids
             GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -125,6 +129,8 @@ Partial Public Class frmFluids
             GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -147,6 +153,8 @@ Partial Public Class frmFluids
             GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -156,6 +164,7 @@ Partial Public Class frmFluids
     ''' </summary>
     Public Function GraphicsDisposeAll()
 
+        atrImage.Dispose()
         atrImage = Nothing
 
         objDisplayBitmap.Dispose()

@@ -87,6 +87,8 @@ Public Class frmGrav
 
         ' Draw the background of the scene
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         ' return the scene bitmap for rendering
         Return objDisplayBitmap
@@ -110,6 +112,8 @@ Public Class frmGrav
 
         ' Draw the background of the scene
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         ' return the scene bitmap for rendering
         Return objDisplayBitmap
@@ -133,6 +137,8 @@ Public Class frmGrav
 
         ' Draw the background of the scene
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         ' return the scene bitmap for rendering
         Return objDisplayBitmap
@@ -144,6 +150,7 @@ Public Class frmGrav
     ''' </summary>
     Public Function GraphicsDisposeAll()
 
+        atrImage.Dispose()
         atrImage = Nothing
 
         'Dispose of bitmap objects from memory

@@ -55,7 +55,7 @@ Public Class frmMomentum
     Private dblBlueVelocity As Double = -20
     Private dblRedVelocity As Double = 30
     ''' <summary>
-    ''' Common velocity after the inelastic collision; only Start on page 3 sets it.
+    ''' Common velocity after the inelastic collision; Start and Pause on page 3 set it.
     ''' </summary>
     Private dblFinalVelocity As Double
     Private dblInitVelocityRed As Double
@@ -136,6 +136,8 @@ Public Class frmMomentum
 
         ' the following line essentially redraws everything.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
 
         'The lines of code below will return the whole screen.
@@ -165,6 +167,8 @@ Public Class frmMomentum
 
         ' the following line essentially redraws everything.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         'The lines of code below will return the whole screen.
         Return objDisplayBitmap
@@ -272,6 +276,8 @@ Public Class frmMomentum
 
         ' the following line essentially redraws everything.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
 
         'The lines of code below will return the whole screen.
@@ -374,6 +380,8 @@ Public Class frmMomentum
 
         ' the following line essentially redraws everything.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
 
         'The lines of code below will return the whole screen.
@@ -387,6 +395,7 @@ Public Class frmMomentum
     ''' </summary>
     Public Function GraphicsDisposeAll()
         'Set the variable attributes to nothing if not already. 'These calls to the dispose routines then dispose of objects.
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()
@@ -709,12 +718,14 @@ Public Class frmMomentum
             End If
             If e.X >= 179 And e.X <= 202 And e.Y >= 237 And e.Y <= 260 Then
                 ' Pause toggles. It stops a running timer and marks it paused, or restarts a
-                ' stopped one without rereading the boxes.
+                ' stopped one without rereading the speed boxes; the common velocity is worked
+                ' out again from the current velocities and masses, as Start does.
                 If Timer1.Enabled Then
                     bolPaused = True
                     Timer1.Enabled = False
                 Else
                     bolPaused = False
+                    dblFinalVelocity = (txtM1.Value * dblRedVelocity + txtM2.Value * dblBlueVelocity) / (txtM1.Value + txtM2.Value)
                     Timer1.Enabled = True
                 End If
             End If

@@ -82,6 +82,8 @@ Public Class frmMotion1D
 
         'Copies the background to the foreground
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         ' All three draw functions return this same bitmap, so picMain always shows one shared
         ' image.
         Return objDisplayBitmap
@@ -111,6 +113,8 @@ Public Class frmMotion1D
 
         'Copies the background to the foreground
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -153,6 +157,8 @@ Public Class frmMotion1D
         objScreenBack.DrawImage(bmpDot, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         'Copies the background to the foreground
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -162,6 +168,7 @@ Public Class frmMotion1D
     ''' </summary>
     Public Function GraphicsDisposeAll()
         'Dispose of the the objects that were created, this should be used when the form is unloaded.
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()

@@ -172,6 +172,8 @@ Public Class frmMotion2d
 
         'Draw image to screen.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         'Return value.
         Return objDisplayBitmap
@@ -211,6 +213,8 @@ Public Class frmMotion2d
 
         'Draw image to screen.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         'Return value.
         Return objDisplayBitmap
@@ -292,6 +296,8 @@ Public Class frmMotion2d
 
         'Draw image to screen.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         'Return value.
         Return objDisplayBitmap
@@ -371,6 +377,8 @@ Public Class frmMotion2d
 
         'Draw image to screen.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         'Return value.
         Return objDisplayBitmap
@@ -443,7 +451,7 @@ Public Class frmMotion2d
             objScreenBack.DrawLine(penRed, rctSprite.X + 1, rctSprite.Y + 1, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 1)
             objScreenBack.DrawLine(penRed, rctSprite.X + 1, rctSprite.Y + 2, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 2)
 
-            If Abs((rctSprite.X + 1) - (rctSprite.X) + ProjectilePoints(PointNum).Vx) > 2 Then
+            If Abs((rctSprite.X + 1) - (rctSprite.X + ProjectilePoints(PointNum).Vx)) > 2 Then
                 objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 1, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 - 1)
                 objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 1, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 - 2)
                 objScreenBack.DrawLine(penRed, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx), rctSprite.Y + 2, CInt(rctSprite.X + ProjectilePoints(PointNum).Vx - 3), rctSprite.Y + 1 + 2)
@@ -468,6 +476,8 @@ Public Class frmMotion2d
 
         'Draw image to screen.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         'Return value.
         Return objDisplayBitmap
@@ -475,8 +485,8 @@ Public Class frmMotion2d
     End Function
 
     ''' <summary>
-    ''' The Graphics and Pen references are only dropped here, while the bitmaps are disposed. After
-    ''' this call no Draw function may run.
+    ''' Each Draw function disposes its own Graphics; this disposes the pens, brush, font and
+    ''' bitmaps. After this call no Draw function may run.
     ''' </summary>
     Public Function GraphicsDisposeAll()
 
@@ -487,6 +497,7 @@ Public Class frmMotion2d
         'None
 
         'Clear variables.
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplay = Nothing
         objScreenBack = Nothing
@@ -511,9 +522,13 @@ Public Class frmMotion2d
         bmpUnit4p.Dispose()
         bmpDemoBack.Dispose()
 
+        penBlack.Dispose()
         penBlack = Nothing
+        penRed.Dispose()
         penRed = Nothing
+        myBrush.Dispose()
         myBrush = Nothing
+        myFont.Dispose()
         myFont = Nothing
 
     End Function

@@ -61,6 +61,8 @@ Partial Public Class frmMotionLaws
 
         ' Copy into display
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         ' The same bitmap is returned every time, so picMain keeps showing this one object.
         Return objDisplayBitmap
@@ -84,6 +86,8 @@ Partial Public Class frmMotionLaws
 
         ' Copy into display
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
     End Function
@@ -106,12 +110,15 @@ Partial Public Class frmMotionLaws
 
         ' Copy into display
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
     End Function
 
     Public Function GraphicsDisposeAll()
         ' Dispose of all images and graphics objects
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()

@@ -168,6 +168,8 @@ Public Class frmOsc
         ' Each frame is composed off-screen and then copied onto the display bitmap with a single
         ' DrawImage.
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
     Public Function GraphicsDrawBackgroundAndbmpScrn1() As System.Drawing.Image
@@ -181,6 +183,8 @@ Public Class frmOsc
         rctSprite.Height = bmpScrn1.Height
         objScreenBack.DrawImage(bmpScrn1, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
     Public Function GraphicsDrawBackgroundAndbmpScrn2() As System.Drawing.Image
@@ -195,12 +199,15 @@ Public Class frmOsc
         rctSprite.Height = bmpScrn2.Height
         objScreenBack.DrawImage(bmpScrn2, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
     ''' <summary>
     ''' After this call, any draw method would use disposed objects. It is called only from Closing.
     ''' </summary>
     Public Function GraphicsDisposeAll()
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()

@@ -152,6 +152,8 @@ Public Class frmSIunits
                 objScreenBack.DrawImage(bmpFrame9, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         End Select
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -167,6 +169,8 @@ Public Class frmSIunits
         objScreenBack.DrawImage(bmpUnitsBase, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -194,6 +198,8 @@ Public Class frmSIunits
         objScreenBack.DrawImage(bmpUnitsHeader, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -209,6 +215,8 @@ Public Class frmSIunits
         objScreenBack.DrawImage(bmpUnitsPrefix, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
     End Function
 
@@ -217,6 +225,7 @@ Public Class frmSIunits
     ''' unless GraphicsInit runs again.
     ''' </summary>
     Public Function GraphicsDisposeAll()
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()
@@ -375,7 +384,7 @@ Public Class frmSIunits
         strForce(12) = "1,newton"
         strForce(13) = "0.2248089,pound-force"
 
-        strPressure(0) = "0.0000102,atmosphere "
+        strPressure(0) = "0.0000098692,atmosphere "
         strPressure(1) = "0.00001,bar"
         strPressure(2) = "0.0007501,cm of mercury"
         strPressure(3) = "100,centipascal"

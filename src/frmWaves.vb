@@ -88,6 +88,8 @@ Public Class frmWaves
         objScreenBack.DrawImage(bmpScrn1, rctSprite, _
           0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
 
     End Function
@@ -157,6 +159,8 @@ Public Class frmWaves
 
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
         Return objDisplayBitmap
 
     End Function
@@ -171,6 +175,8 @@ Public Class frmWaves
         objScreenBack.DrawImage(bmpScrn3, rctSprite, _
           0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -181,16 +187,19 @@ Public Class frmWaves
         objScreenBack.DrawImage(objStaticBackground, 0, 0)
         rctSprite.X = 0
         rctSprite.Y = 0
-        rctSprite.Width = bmpScrn3.Width
-        rctSprite.Height = bmpScrn3.Height
+        rctSprite.Width = bmpScrn4.Width
+        rctSprite.Height = bmpScrn4.Height
         objScreenBack.DrawImage(bmpScrn4, rctSprite, _
           0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
     End Function
     Public Function GraphicsDisposeAll()
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()
@@ -252,6 +261,7 @@ Public Class frmWaves
 
     Private Sub mnuScreen1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuScreen1.Click
         intScreenMode = 1
+        If Timer1.Enabled Then Timer1.Enabled = False
         Me.picMain.Image = GraphicsDrawBackgroundAndbmpScrn1()
         TrackBar1.Visible = False
         TrackBar2.Visible = False
@@ -271,12 +281,14 @@ Public Class frmWaves
 
     Private Sub mnuScreen3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuScreen3.Click
         intScreenMode = 3
+        If Timer1.Enabled Then Timer1.Enabled = False
         Me.picMain.Image = GraphicsDrawBackgroundAndbmpScrn3()
         TrackBar1.Visible = False
         TrackBar2.Visible = False
     End Sub
     Private Sub mnuScreen4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuScreen4.Click
         intScreenMode = 4
+        If Timer1.Enabled Then Timer1.Enabled = False
         Me.picMain.Image = GraphicsDrawBackgroundAndbmpScrn4()
         TrackBar1.Visible = False
         TrackBar2.Visible = False

@@ -65,6 +65,8 @@ Public Class frmWork
         objScreenBack.DrawImage(bmpWorkConst, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         ' Every view returns this same bitmap object, and GraphicsDisposeAll disposes it.
         Return objDisplayBitmap
@@ -85,6 +87,8 @@ Public Class frmWork
         objScreenBack.DrawImage(bmpWorkVary, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -104,6 +108,8 @@ Public Class frmWork
         objScreenBack.DrawImage(bmpKinetic, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -123,6 +129,8 @@ Public Class frmWork
         objScreenBack.DrawImage(bmpPower, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
         objDisplay.DrawImage(objScreenBackBitmap, 0, 0)
+        objScreenBack.Dispose()
+        objDisplay.Dispose()
 
         Return objDisplayBitmap
 
@@ -130,6 +138,7 @@ Public Class frmWork
 
     Public Function GraphicsDisposeAll()
 
+        atrImage.Dispose()
         atrImage = Nothing
         objDisplayBitmap.Dispose()
         objScreenBackBitmap.Dispose()

@@ -55,6 +55,7 @@ Public Class CircularTests
         Assert.True(frm.Timer1.Enabled)
         Tick(frm.Timer1, 2)
         Assert.Equal(3, Member(frm, "CirclePointNumber"))
+        Assert.True(Released(frm.objScreenBack) And Released(frm.objDisplay))
 
         Tap(frm.picMain, 140, 120)
         Assert.False(CBool(Member(frm, "bolVelocity")))
@@ -74,6 +75,10 @@ Public Class CircularTests
         Dim x = CInt(Member(frm, "intPosX"))
         Tick(frm.Timer2)
         Assert.Equal(x + CInt(Member(frm, "intVelX")), Member(frm, "intPosX"))
+
+        frm.mnuForce.PerformClick()
+        Assert.True(frm.Timer1.Enabled)
+        Assert.False(frm.Timer2.Enabled)
         frm.Close()
     End Sub
 

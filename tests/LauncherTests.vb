@@ -77,6 +77,7 @@ Public Class LauncherTests
 
         Dim frame = DirectCast(StartForm.picMain.Image, Bitmap)
         Assert.Equal(Color.FromArgb(&H20, &H70, &HD0).ToArgb(), frame.GetPixel(ico2DX + 10, icoY + 10).ToArgb())
+        Assert.True(Released(StartForm.objScreenBack) And Released(StartForm.objDisplay))
     End Sub
 
     Private Const ico2DX As Integer = 110

@@ -14,8 +14,9 @@ Public Class MomentumTests
         Tap(frm.picMain, 160, 248)
     End Sub
 
-    Private Shared Sub RunUntilTheyMeet(ByVal frm As frmMomentum)
-        Start(frm)
+    ''' <summary>Taps Start, or the area at x (Pause also starts a stopped run), and ticks until they meet.</summary>
+    Private Shared Sub RunUntilTheyMeet(ByVal frm As frmMomentum, Optional ByVal x As Integer = 160)
+        Tap(frm.picMain, x, 248)
         Assert.True(frm.Timer1.Enabled)
         For i As Integer = 1 To 40
             If CBool(Member(frm, "bolCollision")) Then Exit For
@@ -32,6 +33,12 @@ Public Class MomentumTests
 
         Assert.Equal(-10.0, Member(frm, "dblRedVelocity"))
         Assert.Equal(-10.0, Member(frm, "dblBlueVelocity"))
+
+        Tap(frm.picMain, 220, 248)
+        frm.txtM1.Value = 20
+        RunUntilTheyMeet(frm, 190)
+        Assert.Equal(5.0, Member(frm, "dblRedVelocity"))
+        Assert.Equal(5.0, Member(frm, "dblBlueVelocity"))
         frm.Close()
     End Sub
 

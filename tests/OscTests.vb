@@ -20,6 +20,7 @@ Public Class OscTests
         Assert.Equal(2 * Math.PI, CDbl(Member(frm, "dblPeriod")), 9)
         Assert.Equal(1.0, CDbl(Member(frm, "dblAngularFreq")), 9)
         Tick(frm.Timer1, 2)
+        Assert.True(Released(frm.objScreenBack) And Released(frm.objDisplay))
         Assert.Equal(50 * Math.Cos(0.2), CDbl(Member(frm, "dblPos")), 9)
         Assert.Equal(-50 * Math.Sin(0.2), CDbl(Member(frm, "dblVelocity")), 9)
         Assert.Equal(-50 * Math.Cos(0.2), CDbl(Member(frm, "dblAcceleration")), 9)

@@ -39,6 +39,10 @@ Public Class SIunitsTests
         PickTab(frm, 4)
         Assert.Equal("feet", frm.cboFrom.Items(5))
         Assert.Equal(10 / 3.28084, CDbl(Convert(frm, "10", 5, 11)), 12)
+
+        PickTab(frm, 7)
+        Assert.Equal("pascal", frm.cboFrom.Items(12))
+        Assert.Equal(1000 / 101325, CDbl(Convert(frm, "1000", 12, 0)), 6)
         frm.Close()
     End Sub
 

@@ -92,4 +92,14 @@ Module Ui
         Return DirectCast(Open(GetType(T), page), T)
     End Function
 
+    ''' <summary>True once a frame's Graphics has been disposed: GDI+ then refuses it.</summary>
+    Public Function Released(ByVal g As Graphics) As Boolean
+        Try
+            Dim clipEmpty = g.IsClipEmpty
+            Return False
+        Catch ex As ArgumentException
+            Return True
+        End Try
+    End Function
+
 End Module

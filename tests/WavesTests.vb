@@ -32,6 +32,9 @@ Public Class WavesTests
         Assert.Equal(162, Member(frm, "Wave2_Pos"))
         Press(frm.ToolBar1, 2)
         Assert.True(frm.TrackBar1.Visible)
+        frm.mnuScreen1.PerformClick()
+        Assert.False(frm.Timer1.Enabled)
+        frm.mnuScreen2.PerformClick()
 
         Tap(frm.picMain, 190, 248)
         Assert.False(frm.Timer1.Enabled)
