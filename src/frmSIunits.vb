@@ -778,11 +778,11 @@ Public Class frmSIunits
             Dim decTo As Integer = GetDecNum(dblFactors(intTo))
 
             ' When GetDecNum returns -1 for either factor, the result is shown unrounded.
-            ' Otherwise it is rounded to the number of places GetHighest picks from the two.
+            ' Otherwise it is rounded to the number of places GetLowest picks from the two.
             If decFrom = -1 Or decTo = -1 Then
                 iRound = 0
             Else
-                iRound = GetHighest(decTo, decFrom)
+                iRound = GetLowest(decTo, decFrom)
             End If
 
             ' A rounding of 0 places is not applied, because it would cut the result down to a

@@ -283,20 +283,20 @@ Public Function GetLocaleInfo(ByVal Locale As Int32, _
     ''' <summary>
     ''' Always returns the smaller of the two values, e.g. (5, 3) gives 3 and (5, -2) gives -2.
     ''' </summary>
-    Public Function GetHighest(ByVal IntVal1 As Integer, ByVal IntVal2 As Integer) As Integer
+    Public Function GetLowest(ByVal IntVal1 As Integer, ByVal IntVal2 As Integer) As Integer
         If IntVal1 = IntVal2 Then
-            GetHighest = IntVal1
+            GetLowest = IntVal1
         ElseIf IntVal1 > IntVal2 Then
             If IntVal2 = 0 Then
-                GetHighest = 0
+                GetLowest = 0
             Else
-                GetHighest = IntVal2
+                GetLowest = IntVal2
             End If
         ElseIf IntVal2 > IntVal1 Then
             If IntVal1 = 0 Then
-                GetHighest = 0
+                GetLowest = 0
             Else
-                GetHighest = IntVal1
+                GetLowest = IntVal1
             End If
         End If
 
