@@ -34,7 +34,7 @@ Public Class frmMotion2d
 
     Public bmpDemoBack As Bitmap
 
-    Public penBlack As Pen
+    Public penBlue As Pen
     Public penRed As Pen
     Public myBrush As SolidBrush
     Public myFont As Font
@@ -111,8 +111,8 @@ Public Class frmMotion2d
         objStaticBackground = New Bitmap(Assembly.GetExecutingAssembly.GetManifestResourceStream(Assembly.GetExecutingAssembly.GetName.Name & "." & strFilename))
         myFont = New Font("Verdana", 9, FontStyle.Bold)
         myBrush = New SolidBrush(Color.Black)
-        ' penBlack draws in blue and is used for the vertical velocity arrow.
-        penBlack = New Pen(Color.Blue)
+        ' penBlue draws the vertical velocity arrow.
+        penBlue = New Pen(Color.Blue)
         penRed = New Pen(Color.Red)
 
         bmpGraphVel = New Bitmap(Assembly.GetExecutingAssembly.GetManifestResourceStream(Assembly.GetExecutingAssembly.GetName.Name & ".z1_velocity_graph.PNG"))
@@ -425,23 +425,23 @@ Public Class frmMotion2d
             ' The vertical arrow is drawn one pixel per m/s, not with the plot scale, and is
             ' doubled one pixel apart to make it two pixels wide. A negative Vy points the arrow
             ' down.
-            objScreenBack.DrawLine(penBlack, rctSprite.X + 1, rctSprite.Y + 1, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy))
-            objScreenBack.DrawLine(penBlack, rctSprite.X + 2, rctSprite.Y + 1, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy))
+            objScreenBack.DrawLine(penBlue, rctSprite.X + 1, rctSprite.Y + 1, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy))
+            objScreenBack.DrawLine(penBlue, rctSprite.X + 2, rctSprite.Y + 1, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy))
 
             ' This reduces to Abs(Vy). Heads are drawn only on shafts longer than 3 px. For a
             ' downward arrow the head lines go up from the tip, back along the shaft.
             If Abs((rctSprite.Y + 1) - (rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy)) > 3 Then
 
                 If ProjectilePoints(PointNum).Vy < 0 Then
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X - 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 3, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 4, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X - 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 3, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 4, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy - 3))
                 Else
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X - 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 3, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
-                    objScreenBack.DrawLine(penBlack, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 4, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X - 1, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 3, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
+                    objScreenBack.DrawLine(penBlue, rctSprite.X + 2, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy), rctSprite.X + 4, CInt(rctSprite.Y + 1 - ProjectilePoints(PointNum).Vy + 3))
                 End If
 
             End If
@@ -522,8 +522,8 @@ Public Class frmMotion2d
         bmpUnit4p.Dispose()
         bmpDemoBack.Dispose()
 
-        penBlack.Dispose()
-        penBlack = Nothing
+        penBlue.Dispose()
+        penBlue = Nothing
         penRed.Dispose()
         penRed = Nothing
         myBrush.Dispose()

@@ -57,7 +57,7 @@ Public Class frmWaves
     Dim intScreenMode As Integer
 
     Dim PlotPen As New System.Drawing.Pen(System.Drawing.Color.Black)
-    Dim BrownPen As New System.Drawing.Pen(System.Drawing.Color.DarkBlue)
+    Dim DarkBluePen As New System.Drawing.Pen(System.Drawing.Color.DarkBlue)
 #Region "Graphics Functions"
     Public Function GraphicsInit()
         Dim str As String = "z_1dmotion.jpg"
@@ -142,8 +142,8 @@ Public Class frmWaves
         ' Each segment is drawn twice, one pixel apart, to give a two-pixel line. The +20 shifts
         ' the plot so it starts to the right of the left slider.
         For ctr = 6 To 200 Step 3
-            objScreenBack.DrawLine(BrownPen, ctr - 3 + 20, CInt(WavePlot(ctr - 3) - 1), ctr + 20, CInt(WavePlot(ctr) - 1))
-            objScreenBack.DrawLine(BrownPen, ctr - 3 + 20, CInt(WavePlot(ctr - 3)), ctr + 20, CInt(WavePlot(ctr)))
+            objScreenBack.DrawLine(DarkBluePen, ctr - 3 + 20, CInt(WavePlot(ctr - 3) - 1), ctr + 20, CInt(WavePlot(ctr) - 1))
+            objScreenBack.DrawLine(DarkBluePen, ctr - 3 + 20, CInt(WavePlot(ctr - 3)), ctr + 20, CInt(WavePlot(ctr)))
 
         Next
         ' These frames are drawn round the two sliders, one pixel outside their bounds.
@@ -212,7 +212,7 @@ Public Class frmWaves
         objDisplay = Nothing
         objScreenBack = Nothing
         PlotPen.Dispose()
-        BrownPen.Dispose()
+        DarkBluePen.Dispose()
     End Function
 #End Region
     Private Sub frmWaves_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
