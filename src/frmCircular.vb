@@ -195,7 +195,7 @@ Partial Public Class frmCircular
     Function GraphicsDrawBackgroundAndSpriteForceDemo(PointNumber As Integer) As Drawing.Image
 
         ' Seven vertices, matching the seven outline arrays for each arrow.
-        Dim CenterPar(6) As Point
+        Dim ArrowPoints(6) As Point
 
         ' Each frame first repaints the static background onto objScreenBackBitmap, which erases
         ' the previous ball and arrows. Skipping that step leaves a trail.
@@ -224,40 +224,40 @@ Partial Public Class frmCircular
             ' The string is drawn before the arrows and the ball so they cover it.
             objScreenBack.DrawLine(BlackPen, CInt(CircleCenter.X), CInt(CircleCenter.Y), CInt(CircleCoords(PointNumber).X), CInt(CircleCoords(PointNumber).Y))
             If bolVelocity = True Then
-                CenterPar(0).X = CInt(CircleOuterCoords1(PointNumber).X)
-                CenterPar(0).Y = CInt(CircleOuterCoords1(PointNumber).Y)
-                CenterPar(1).X = CInt(CircleOuterCoords2(PointNumber).X)
-                CenterPar(1).Y = CInt(CircleOuterCoords2(PointNumber).Y)
-                CenterPar(2).X = CInt(CircleOuterCoords3(PointNumber).X)
-                CenterPar(2).Y = CInt(CircleOuterCoords3(PointNumber).Y)
-                CenterPar(3).X = CInt(CircleOuterCoords4(PointNumber).X)
-                CenterPar(3).Y = CInt(CircleOuterCoords4(PointNumber).Y)
-                CenterPar(4).X = CInt(CircleOuterCoords5(PointNumber).X)
-                CenterPar(4).Y = CInt(CircleOuterCoords5(PointNumber).Y)
-                CenterPar(5).X = CInt(CircleOuterCoords6(PointNumber).X)
-                CenterPar(5).Y = CInt(CircleOuterCoords6(PointNumber).Y)
-                CenterPar(6).X = CInt(CircleOuterCoords7(PointNumber).X)
-                CenterPar(6).Y = CInt(CircleOuterCoords7(PointNumber).Y)
-                objScreenBack.FillPolygon(RedBrush, CenterPar)
-                objScreenBack.DrawPolygon(BlackPen, CenterPar)
+                ArrowPoints(0).X = CInt(CircleOuterCoords1(PointNumber).X)
+                ArrowPoints(0).Y = CInt(CircleOuterCoords1(PointNumber).Y)
+                ArrowPoints(1).X = CInt(CircleOuterCoords2(PointNumber).X)
+                ArrowPoints(1).Y = CInt(CircleOuterCoords2(PointNumber).Y)
+                ArrowPoints(2).X = CInt(CircleOuterCoords3(PointNumber).X)
+                ArrowPoints(2).Y = CInt(CircleOuterCoords3(PointNumber).Y)
+                ArrowPoints(3).X = CInt(CircleOuterCoords4(PointNumber).X)
+                ArrowPoints(3).Y = CInt(CircleOuterCoords4(PointNumber).Y)
+                ArrowPoints(4).X = CInt(CircleOuterCoords5(PointNumber).X)
+                ArrowPoints(4).Y = CInt(CircleOuterCoords5(PointNumber).Y)
+                ArrowPoints(5).X = CInt(CircleOuterCoords6(PointNumber).X)
+                ArrowPoints(5).Y = CInt(CircleOuterCoords6(PointNumber).Y)
+                ArrowPoints(6).X = CInt(CircleOuterCoords7(PointNumber).X)
+                ArrowPoints(6).Y = CInt(CircleOuterCoords7(PointNumber).Y)
+                objScreenBack.FillPolygon(RedBrush, ArrowPoints)
+                objScreenBack.DrawPolygon(BlackPen, ArrowPoints)
             End If
             If bolForce = True Then
-                CenterPar(0).X = CInt(CircleInnerCoords1(PointNumber).X)
-                CenterPar(0).Y = CInt(CircleInnerCoords1(PointNumber).Y)
-                CenterPar(1).X = CInt(CircleInnerCoords2(PointNumber).X)
-                CenterPar(1).Y = CInt(CircleInnerCoords2(PointNumber).Y)
-                CenterPar(2).X = CInt(CircleInnerCoords3(PointNumber).X)
-                CenterPar(2).Y = CInt(CircleInnerCoords3(PointNumber).Y)
-                CenterPar(3).X = CInt(CircleInnerCoords4(PointNumber).X)
-                CenterPar(3).Y = CInt(CircleInnerCoords4(PointNumber).Y)
-                CenterPar(4).X = CInt(CircleInnerCoords5(PointNumber).X)
-                CenterPar(4).Y = CInt(CircleInnerCoords5(PointNumber).Y)
-                CenterPar(5).X = CInt(CircleInnerCoords6(PointNumber).X)
-                CenterPar(5).Y = CInt(CircleInnerCoords6(PointNumber).Y)
-                CenterPar(6).X = CInt(CircleInnerCoords7(PointNumber).X)
-                CenterPar(6).Y = CInt(CircleInnerCoords7(PointNumber).Y)
-                objScreenBack.FillPolygon(BlueBrush, CenterPar)
-                objScreenBack.DrawPolygon(BlackPen, CenterPar)
+                ArrowPoints(0).X = CInt(CircleInnerCoords1(PointNumber).X)
+                ArrowPoints(0).Y = CInt(CircleInnerCoords1(PointNumber).Y)
+                ArrowPoints(1).X = CInt(CircleInnerCoords2(PointNumber).X)
+                ArrowPoints(1).Y = CInt(CircleInnerCoords2(PointNumber).Y)
+                ArrowPoints(2).X = CInt(CircleInnerCoords3(PointNumber).X)
+                ArrowPoints(2).Y = CInt(CircleInnerCoords3(PointNumber).Y)
+                ArrowPoints(3).X = CInt(CircleInnerCoords4(PointNumber).X)
+                ArrowPoints(3).Y = CInt(CircleInnerCoords4(PointNumber).Y)
+                ArrowPoints(4).X = CInt(CircleInnerCoords5(PointNumber).X)
+                ArrowPoints(4).Y = CInt(CircleInnerCoords5(PointNumber).Y)
+                ArrowPoints(5).X = CInt(CircleInnerCoords6(PointNumber).X)
+                ArrowPoints(5).Y = CInt(CircleInnerCoords6(PointNumber).Y)
+                ArrowPoints(6).X = CInt(CircleInnerCoords7(PointNumber).X)
+                ArrowPoints(6).Y = CInt(CircleInnerCoords7(PointNumber).Y)
+                objScreenBack.FillPolygon(BlueBrush, ArrowPoints)
+                objScreenBack.DrawPolygon(BlackPen, ArrowPoints)
             End If
             ' The ball is drawn last so it sits above both arrows.
             objScreenBack.DrawImage(bmpBall, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, System.Drawing.GraphicsUnit.Pixel, atrImage)

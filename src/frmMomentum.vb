@@ -181,7 +181,7 @@ Public Class frmMomentum
     ''' </summary>
     Public Function GraphicsDrawBackgroundAndbmpScrn3() As Image
         'This sub retrunes the background image and sprite to the cal module. 
-        Dim ptbRedVelocity(6) As Point
+        Dim ptbVelocity(6) As Point
 
         'These two part set up the the two graphic objects used for screen drawing.
         objScreenBack = Graphics.FromImage(objScreenBackBitmap)
@@ -218,27 +218,27 @@ Public Class frmMomentum
             ' head is 6 px long and 12 px tall. Point 3 is the tip at center + velocity, so the
             ' arrow length in pixels equals the velocity. Each Double sum is rounded into an
             ' Integer coordinate.
-            ptbRedVelocity(0).X = intRedCenter : ptbRedVelocity(0).Y = 158 ' The point of arrow.
-            ptbRedVelocity(1).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(1).Y = 158
-            ptbRedVelocity(2).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(2).Y = 154
-            ptbRedVelocity(3).X = intRedCenter + dblRedVelocity : ptbRedVelocity(3).Y = 160
-            ptbRedVelocity(4).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(4).Y = 166
-            ptbRedVelocity(5).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(5).Y = 162
-            ptbRedVelocity(6).X = intRedCenter : ptbRedVelocity(6).Y = 162
-            objScreenBack.FillPolygon(RedBrush, ptbRedVelocity) ' Fill the velocity vector with red
-            objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity) ' drew the boundary with black 
+            ptbVelocity(0).X = intRedCenter : ptbVelocity(0).Y = 158 ' The point of arrow.
+            ptbVelocity(1).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(1).Y = 158
+            ptbVelocity(2).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(2).Y = 154
+            ptbVelocity(3).X = intRedCenter + dblRedVelocity : ptbVelocity(3).Y = 160
+            ptbVelocity(4).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(4).Y = 166
+            ptbVelocity(5).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(5).Y = 162
+            ptbVelocity(6).X = intRedCenter : ptbVelocity(6).Y = 162
+            objScreenBack.FillPolygon(RedBrush, ptbVelocity) ' Fill the velocity vector with red
+            objScreenBack.DrawPolygon(Blackpen, ptbVelocity) ' drew the boundary with black 
         End If
 
         If (Math.Abs(dblBlueVelocity) > 3) And bolCollision = False Then
-            ptbRedVelocity(0).X = intBlueCenter : ptbRedVelocity(0).Y = 158 ' The point of arrow.
-            ptbRedVelocity(1).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(1).Y = 158
-            ptbRedVelocity(2).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(2).Y = 154
-            ptbRedVelocity(3).X = intBlueCenter + dblBlueVelocity : ptbRedVelocity(3).Y = 160
-            ptbRedVelocity(4).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(4).Y = 166
-            ptbRedVelocity(5).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(5).Y = 162
-            ptbRedVelocity(6).X = intBlueCenter : ptbRedVelocity(6).Y = 162
-            objScreenBack.FillPolygon(BlueBrush, ptbRedVelocity) ' Fill the velocity vector with blue
-            objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+            ptbVelocity(0).X = intBlueCenter : ptbVelocity(0).Y = 158 ' The point of arrow.
+            ptbVelocity(1).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(1).Y = 158
+            ptbVelocity(2).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(2).Y = 154
+            ptbVelocity(3).X = intBlueCenter + dblBlueVelocity : ptbVelocity(3).Y = 160
+            ptbVelocity(4).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(4).Y = 166
+            ptbVelocity(5).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(5).Y = 162
+            ptbVelocity(6).X = intBlueCenter : ptbVelocity(6).Y = 162
+            objScreenBack.FillPolygon(BlueBrush, ptbVelocity) ' Fill the velocity vector with blue
+            objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
         End If
 
         ' Rounded to two places for display only; the stored velocities keep full precision.
@@ -251,25 +251,25 @@ Public Class frmMomentum
                 ' rctSprite.Y still holds 150 from the blue ball drawn above, so this arrow sits
                 ' at y 158 to 162 like the ball arrows. Moving the ball drawing or changing its Y
                 ' moves this arrow too.
-                ptbRedVelocity(0).X = intCombinedCenter : ptbRedVelocity(0).Y = rctSprite.Y - 2 + 10 ' The point of arrow.
-                ptbRedVelocity(1).X = intCombinedCenter + dblFinalVelocity - 6 : ptbRedVelocity(1).Y = rctSprite.Y - 2 + 10
-                ptbRedVelocity(2).X = intCombinedCenter + dblFinalVelocity - 6 : ptbRedVelocity(2).Y = rctSprite.Y - 6 + 10
-                ptbRedVelocity(3).X = intCombinedCenter + dblFinalVelocity : ptbRedVelocity(3).Y = rctSprite.Y + 10
-                ptbRedVelocity(4).X = intCombinedCenter + dblFinalVelocity - 6 : ptbRedVelocity(4).Y = rctSprite.Y + 6 + 10
-                ptbRedVelocity(5).X = intCombinedCenter + dblFinalVelocity - 6 : ptbRedVelocity(5).Y = rctSprite.Y + 2 + 10
-                ptbRedVelocity(6).X = intCombinedCenter : ptbRedVelocity(6).Y = rctSprite.Y + 2 + 10
-                objScreenBack.FillPolygon(Greenbrush, ptbRedVelocity) ' Fill the velocity vector with green
-                objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+                ptbVelocity(0).X = intCombinedCenter : ptbVelocity(0).Y = rctSprite.Y - 2 + 10 ' The point of arrow.
+                ptbVelocity(1).X = intCombinedCenter + dblFinalVelocity - 6 : ptbVelocity(1).Y = rctSprite.Y - 2 + 10
+                ptbVelocity(2).X = intCombinedCenter + dblFinalVelocity - 6 : ptbVelocity(2).Y = rctSprite.Y - 6 + 10
+                ptbVelocity(3).X = intCombinedCenter + dblFinalVelocity : ptbVelocity(3).Y = rctSprite.Y + 10
+                ptbVelocity(4).X = intCombinedCenter + dblFinalVelocity - 6 : ptbVelocity(4).Y = rctSprite.Y + 6 + 10
+                ptbVelocity(5).X = intCombinedCenter + dblFinalVelocity - 6 : ptbVelocity(5).Y = rctSprite.Y + 2 + 10
+                ptbVelocity(6).X = intCombinedCenter : ptbVelocity(6).Y = rctSprite.Y + 2 + 10
+                objScreenBack.FillPolygon(Greenbrush, ptbVelocity) ' Fill the velocity vector with green
+                objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
             Else
-                ptbRedVelocity(0).X = intCombinedCenter : ptbRedVelocity(0).Y = rctSprite.Y - 2 + 10 ' The point of arrow.
-                ptbRedVelocity(1).X = intCombinedCenter + dblFinalVelocity + 6 : ptbRedVelocity(1).Y = rctSprite.Y - 2 + 10
-                ptbRedVelocity(2).X = intCombinedCenter + dblFinalVelocity + 6 : ptbRedVelocity(2).Y = rctSprite.Y - 6 + 10
-                ptbRedVelocity(3).X = intCombinedCenter + dblFinalVelocity : ptbRedVelocity(3).Y = rctSprite.Y + 10
-                ptbRedVelocity(4).X = intCombinedCenter + dblFinalVelocity + 6 : ptbRedVelocity(4).Y = rctSprite.Y + 6 + 10
-                ptbRedVelocity(5).X = intCombinedCenter + dblFinalVelocity + 6 : ptbRedVelocity(5).Y = rctSprite.Y + 2 + 10
-                ptbRedVelocity(6).X = intCombinedCenter : ptbRedVelocity(6).Y = rctSprite.Y + 2 + 10
-                objScreenBack.FillPolygon(Greenbrush, ptbRedVelocity) ' Fill the velocity vector with green
-                objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+                ptbVelocity(0).X = intCombinedCenter : ptbVelocity(0).Y = rctSprite.Y - 2 + 10 ' The point of arrow.
+                ptbVelocity(1).X = intCombinedCenter + dblFinalVelocity + 6 : ptbVelocity(1).Y = rctSprite.Y - 2 + 10
+                ptbVelocity(2).X = intCombinedCenter + dblFinalVelocity + 6 : ptbVelocity(2).Y = rctSprite.Y - 6 + 10
+                ptbVelocity(3).X = intCombinedCenter + dblFinalVelocity : ptbVelocity(3).Y = rctSprite.Y + 10
+                ptbVelocity(4).X = intCombinedCenter + dblFinalVelocity + 6 : ptbVelocity(4).Y = rctSprite.Y + 6 + 10
+                ptbVelocity(5).X = intCombinedCenter + dblFinalVelocity + 6 : ptbVelocity(5).Y = rctSprite.Y + 2 + 10
+                ptbVelocity(6).X = intCombinedCenter : ptbVelocity(6).Y = rctSprite.Y + 2 + 10
+                objScreenBack.FillPolygon(Greenbrush, ptbVelocity) ' Fill the velocity vector with green
+                objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
             End If
 
         End If
@@ -290,7 +290,7 @@ Public Class frmMomentum
     ''' </summary>
     Public Function GraphicsDrawBackgroundAndbmpScrn4() As Image
         'This sub retrunes the background image and sprite to the cal module. 
-        Dim ptbRedVelocity(6) As Point
+        Dim ptbVelocity(6) As Point
 
         'These two part set up the the two graphic objects used for screen drawing.
         objScreenBack = Graphics.FromImage(objScreenBackBitmap)
@@ -327,50 +327,50 @@ Public Class frmMomentum
             ' by sign: its base is 6 px behind the tip for rightward motion and 6 px ahead of it
             ' for leftward.
             If dblRedVelocity > 0 Then
-                ptbRedVelocity(0).X = intRedCenter : ptbRedVelocity(0).Y = 158 ' The point of arrow.
-                ptbRedVelocity(1).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(1).Y = 158
-                ptbRedVelocity(2).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(2).Y = 154
-                ptbRedVelocity(3).X = intRedCenter + dblRedVelocity : ptbRedVelocity(3).Y = 160
-                ptbRedVelocity(4).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(4).Y = 166
-                ptbRedVelocity(5).X = intRedCenter + dblRedVelocity - 6 : ptbRedVelocity(5).Y = 162
-                ptbRedVelocity(6).X = intRedCenter : ptbRedVelocity(6).Y = 162
-                objScreenBack.FillPolygon(RedBrush, ptbRedVelocity) ' Fill the velocity vector with red
-                objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+                ptbVelocity(0).X = intRedCenter : ptbVelocity(0).Y = 158 ' The point of arrow.
+                ptbVelocity(1).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(1).Y = 158
+                ptbVelocity(2).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(2).Y = 154
+                ptbVelocity(3).X = intRedCenter + dblRedVelocity : ptbVelocity(3).Y = 160
+                ptbVelocity(4).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(4).Y = 166
+                ptbVelocity(5).X = intRedCenter + dblRedVelocity - 6 : ptbVelocity(5).Y = 162
+                ptbVelocity(6).X = intRedCenter : ptbVelocity(6).Y = 162
+                objScreenBack.FillPolygon(RedBrush, ptbVelocity) ' Fill the velocity vector with red
+                objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
             Else
-                ptbRedVelocity(0).X = intRedCenter : ptbRedVelocity(0).Y = 158 ' The point of arrow.
-                ptbRedVelocity(1).X = intRedCenter + dblRedVelocity + 6 : ptbRedVelocity(1).Y = 158
-                ptbRedVelocity(2).X = intRedCenter + dblRedVelocity + 6 : ptbRedVelocity(2).Y = 154
-                ptbRedVelocity(3).X = intRedCenter + dblRedVelocity : ptbRedVelocity(3).Y = 160
-                ptbRedVelocity(4).X = intRedCenter + dblRedVelocity + 6 : ptbRedVelocity(4).Y = 166
-                ptbRedVelocity(5).X = intRedCenter + dblRedVelocity + 6 : ptbRedVelocity(5).Y = 162
-                ptbRedVelocity(6).X = intRedCenter : ptbRedVelocity(6).Y = 162
-                objScreenBack.FillPolygon(RedBrush, ptbRedVelocity) ' Fill the velocity vector with red
-                objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+                ptbVelocity(0).X = intRedCenter : ptbVelocity(0).Y = 158 ' The point of arrow.
+                ptbVelocity(1).X = intRedCenter + dblRedVelocity + 6 : ptbVelocity(1).Y = 158
+                ptbVelocity(2).X = intRedCenter + dblRedVelocity + 6 : ptbVelocity(2).Y = 154
+                ptbVelocity(3).X = intRedCenter + dblRedVelocity : ptbVelocity(3).Y = 160
+                ptbVelocity(4).X = intRedCenter + dblRedVelocity + 6 : ptbVelocity(4).Y = 166
+                ptbVelocity(5).X = intRedCenter + dblRedVelocity + 6 : ptbVelocity(5).Y = 162
+                ptbVelocity(6).X = intRedCenter : ptbVelocity(6).Y = 162
+                objScreenBack.FillPolygon(RedBrush, ptbVelocity) ' Fill the velocity vector with red
+                objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
             End If
         End If
 
         If (Math.Abs(dblBlueVelocity) > 3) Then
             ' Blue tests for negative first, but both branches mirror the red ones.
             If dblBlueVelocity < 0 Then
-                ptbRedVelocity(0).X = intBlueCenter : ptbRedVelocity(0).Y = 158 ' The point of arrow.
-                ptbRedVelocity(1).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(1).Y = 158
-                ptbRedVelocity(2).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(2).Y = 154
-                ptbRedVelocity(3).X = intBlueCenter + dblBlueVelocity : ptbRedVelocity(3).Y = 160
-                ptbRedVelocity(4).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(4).Y = 166
-                ptbRedVelocity(5).X = intBlueCenter + dblBlueVelocity + 6 : ptbRedVelocity(5).Y = 162
-                ptbRedVelocity(6).X = intBlueCenter : ptbRedVelocity(6).Y = 162
-                objScreenBack.FillPolygon(BlueBrush, ptbRedVelocity) ' Fill the velocity vector with blue
-                objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+                ptbVelocity(0).X = intBlueCenter : ptbVelocity(0).Y = 158 ' The point of arrow.
+                ptbVelocity(1).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(1).Y = 158
+                ptbVelocity(2).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(2).Y = 154
+                ptbVelocity(3).X = intBlueCenter + dblBlueVelocity : ptbVelocity(3).Y = 160
+                ptbVelocity(4).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(4).Y = 166
+                ptbVelocity(5).X = intBlueCenter + dblBlueVelocity + 6 : ptbVelocity(5).Y = 162
+                ptbVelocity(6).X = intBlueCenter : ptbVelocity(6).Y = 162
+                objScreenBack.FillPolygon(BlueBrush, ptbVelocity) ' Fill the velocity vector with blue
+                objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
             Else
-                ptbRedVelocity(0).X = intBlueCenter : ptbRedVelocity(0).Y = 158 ' The point of arrow.
-                ptbRedVelocity(1).X = intBlueCenter + dblBlueVelocity - 6 : ptbRedVelocity(1).Y = 158
-                ptbRedVelocity(2).X = intBlueCenter + dblBlueVelocity - 6 : ptbRedVelocity(2).Y = 154
-                ptbRedVelocity(3).X = intBlueCenter + dblBlueVelocity : ptbRedVelocity(3).Y = 160
-                ptbRedVelocity(4).X = intBlueCenter + dblBlueVelocity - 6 : ptbRedVelocity(4).Y = 166
-                ptbRedVelocity(5).X = intBlueCenter + dblBlueVelocity - 6 : ptbRedVelocity(5).Y = 162
-                ptbRedVelocity(6).X = intBlueCenter : ptbRedVelocity(6).Y = 162
-                objScreenBack.FillPolygon(BlueBrush, ptbRedVelocity) ' Fill the velocity vector with blue
-                objScreenBack.DrawPolygon(Blackpen, ptbRedVelocity)   ' drew the boundary with black 
+                ptbVelocity(0).X = intBlueCenter : ptbVelocity(0).Y = 158 ' The point of arrow.
+                ptbVelocity(1).X = intBlueCenter + dblBlueVelocity - 6 : ptbVelocity(1).Y = 158
+                ptbVelocity(2).X = intBlueCenter + dblBlueVelocity - 6 : ptbVelocity(2).Y = 154
+                ptbVelocity(3).X = intBlueCenter + dblBlueVelocity : ptbVelocity(3).Y = 160
+                ptbVelocity(4).X = intBlueCenter + dblBlueVelocity - 6 : ptbVelocity(4).Y = 166
+                ptbVelocity(5).X = intBlueCenter + dblBlueVelocity - 6 : ptbVelocity(5).Y = 162
+                ptbVelocity(6).X = intBlueCenter : ptbVelocity(6).Y = 162
+                objScreenBack.FillPolygon(BlueBrush, ptbVelocity) ' Fill the velocity vector with blue
+                objScreenBack.DrawPolygon(Blackpen, ptbVelocity)   ' drew the boundary with black 
             End If
         End If
 
