@@ -35,7 +35,7 @@ Public Class frmOsc
     ''' </summary>
     Private dblAmplitude As Double = 50
     Private dblTime As Double = 0
-    Private dblEquilibrium As Int32 = 130
+    Private intEquilibrium As Int32 = 130
     Private dblVelocity As Double
     Private dblAcceleration As Double
     Private dblPos As Double
@@ -158,12 +158,12 @@ Public Class frmOsc
 
         ' The marks are at -A, 0 and +A around the equilibrium line, shifted down 14 pixels. Each
         ' label is 7 pixels above its mark.
-        objScreenBack.DrawLine(BlackPen, 50, CInt(dblEquilibrium - dblAmplitude + 2 * 7), 50 + 14 + 1, CInt(dblEquilibrium - dblAmplitude + 2 * 7))
-        objScreenBack.DrawLine(BlackPen, 50, dblEquilibrium + 2 * 7, 50 + 14 + 1, dblEquilibrium + 2 * 7)
-        objScreenBack.DrawLine(BlackPen, 50, CInt(dblEquilibrium + dblAmplitude + 2 * 7), 50 + 14 + 1, CInt(dblEquilibrium + dblAmplitude + 2 * 7))
-        objScreenBack.DrawString("-A", myFont, BlackBrush, 50 + 2 * 10, dblEquilibrium - dblAmplitude + 7)
-        objScreenBack.DrawString(" 0", myFont, BlackBrush, 50 + 2 * 10, dblEquilibrium + 7)
-        objScreenBack.DrawString("+A", myFont, BlackBrush, 50 + 2 * 10, dblEquilibrium + dblAmplitude + 7)
+        objScreenBack.DrawLine(BlackPen, 50, CInt(intEquilibrium - dblAmplitude + 2 * 7), 50 + 14 + 1, CInt(intEquilibrium - dblAmplitude + 2 * 7))
+        objScreenBack.DrawLine(BlackPen, 50, intEquilibrium + 2 * 7, 50 + 14 + 1, intEquilibrium + 2 * 7)
+        objScreenBack.DrawLine(BlackPen, 50, CInt(intEquilibrium + dblAmplitude + 2 * 7), 50 + 14 + 1, CInt(intEquilibrium + dblAmplitude + 2 * 7))
+        objScreenBack.DrawString("-A", myFont, BlackBrush, 50 + 2 * 10, intEquilibrium - dblAmplitude + 7)
+        objScreenBack.DrawString(" 0", myFont, BlackBrush, 50 + 2 * 10, intEquilibrium + 7)
+        objScreenBack.DrawString("+A", myFont, BlackBrush, 50 + 2 * 10, intEquilibrium + dblAmplitude + 7)
 
         ' Each frame is composed off-screen and then copied onto the display bitmap with a single
         ' DrawImage.
@@ -299,7 +299,7 @@ Public Class frmOsc
         txtM.Visible = True
         ' The first draw places the bottom at equilibrium plus 50, whatever the current amplitude
         ' is.
-        Me.picMain.Image = GraphicsDrawBackgroundAndSpring(0, 50 + dblEquilibrium)
+        Me.picMain.Image = GraphicsDrawBackgroundAndSpring(0, 50 + intEquilibrium)
 
     End Sub
 
@@ -313,7 +313,7 @@ Public Class frmOsc
         dblAcceleration = -1 * (dblAngularFreq ^ 2) * dblAmplitude * Math.Cos(dblAngularFreq * dblTime)
         ' The spring's bottom follows the position around the equilibrium line. At time 0 it sits
         ' at 130 + A.
-        picMain.Image = GraphicsDrawBackgroundAndSpring(0, dblPos + dblEquilibrium)
+        picMain.Image = GraphicsDrawBackgroundAndSpring(0, dblPos + intEquilibrium)
         ' A step of 0.2 per tick with Timer1.Interval at 200 ms keeps simulated time in step with
         ' real seconds.
         dblTime += 0.2
@@ -335,7 +335,7 @@ Public Class frmOsc
             dblAngularFreq = 2 * Math.PI / dblPeriod
             ' While stopped, the spring is drawn at +A, the same position the cosine gives at time
             ' 0.
-            picMain.Image = GraphicsDrawBackgroundAndSpring(0, txtA.Value + dblEquilibrium)
+            picMain.Image = GraphicsDrawBackgroundAndSpring(0, txtA.Value + intEquilibrium)
         End If
     End Sub
 
@@ -390,7 +390,7 @@ Public Class frmOsc
             dblAmplitude = CDbl(txtA.Value)
             dblPeriod = 2 * Math.PI * (dblMass / dblSpringConstant) ^ 0.5
             dblAngularFreq = 2 * Math.PI / dblPeriod
-            picMain.Image = GraphicsDrawBackgroundAndSpring(0, txtA.Value + dblEquilibrium)
+            picMain.Image = GraphicsDrawBackgroundAndSpring(0, txtA.Value + intEquilibrium)
         End If
     End Sub
     Private Sub txtM_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtM.ValueChanged
@@ -401,7 +401,7 @@ Public Class frmOsc
             dblAmplitude = CDbl(txtA.Value)
             dblPeriod = 2 * Math.PI * (dblMass / dblSpringConstant) ^ 0.5
             dblAngularFreq = 2 * Math.PI / dblPeriod
-            picMain.Image = GraphicsDrawBackgroundAndSpring(0, txtA.Value + dblEquilibrium)
+            picMain.Image = GraphicsDrawBackgroundAndSpring(0, txtA.Value + intEquilibrium)
         End If
     End Sub
 
