@@ -31,7 +31,7 @@ Public Class frmGrav
     ''' GetManifestResourceStream returns Nothing and the Bitmap constructor fails.
     ''' </summary>
     Public Function GraphicsInit()
-        Dim strFullMapName As String = "z_1dmotion.jpg"
+        Dim strFilename As String = "z_1dmotion.jpg"
 
         ' Set up the image attributes so that white is set to transparent.
         atrImage = New System.Drawing.Imaging.ImageAttributes()
@@ -47,16 +47,16 @@ Public Class frmGrav
 
         objDisplayBitmap = New Bitmap( _
         Assembly.GetExecutingAssembly.GetManifestResourceStream( _
-        Assembly.GetExecutingAssembly.GetName.Name & "." & strFullMapName))
+        Assembly.GetExecutingAssembly.GetName.Name & "." & strFilename))
         ' Three separate bitmaps come from the same resource. objStaticBackground is never drawn
         ' on, so each page draw can start from an unmarked copy. objScreenBackBitmap holds the
         ' composite, and objDisplayBitmap is the one handed to picMain.
         objScreenBackBitmap = New Bitmap( _
         Assembly.GetExecutingAssembly.GetManifestResourceStream( _
-        Assembly.GetExecutingAssembly.GetName.Name & "." & strFullMapName))
+        Assembly.GetExecutingAssembly.GetName.Name & "." & strFilename))
         objStaticBackground = New Bitmap( _
         Assembly.GetExecutingAssembly.GetManifestResourceStream( _
-        Assembly.GetExecutingAssembly.GetName.Name & "." & strFullMapName))
+        Assembly.GetExecutingAssembly.GetName.Name & "." & strFilename))
         bmpScrn1 = New Bitmap( _
         Assembly.GetExecutingAssembly.GetManifestResourceStream( _
         Assembly.GetExecutingAssembly.GetName.Name & ".z8_Screen1.PNG"))

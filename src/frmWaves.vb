@@ -60,15 +60,15 @@ Public Class frmWaves
     Dim DarkBluePen As New System.Drawing.Pen(System.Drawing.Color.DarkBlue)
 #Region "Graphics Functions"
     Public Function GraphicsInit()
-        Dim str As String = "z_1dmotion.jpg"
+        Dim strFilename As String = "z_1dmotion.jpg"
         atrImage = New ImageAttributes
         ' White pixels of the screen overlays become transparent, so the background shows through.
         atrImage.SetColorKey(Color.White, Color.White)
         ' Embedded resource names are the assembly name, a dot and the file name, so renaming
         ' either breaks the load.
-        objDisplayBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & "." & str))
-        objScreenBackBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & "." & str))
-        objStaticBackground = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & "." & str))
+        objDisplayBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & "." & strFilename))
+        objScreenBackBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & "." & strFilename))
+        objStaticBackground = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & "." & strFilename))
 
         bmpScrn1 = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & ".z10_Screen1.PNG"))
         bmpScrn2 = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & ".z10_Screen2.PNG"))

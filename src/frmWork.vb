@@ -21,9 +21,9 @@ Public Class frmWork
 
     Public Function GraphicsInit()
 
-        Dim strBlueSpriteFile As String
+        Dim strFilename As String
 
-        strBlueSpriteFile = "z_1dmotion.jpg"
+        strFilename = "z_1dmotion.jpg"
         atrImage = New ImageAttributes
         ' Pure white pixels in the overlay images are drawn as transparent, so the background
         ' shows through them.
@@ -33,11 +33,11 @@ Public Class frmWork
         ' static copy stays unchanged, the back buffer is redrawn, and the display copy is
         ' returned. GetManifestResourceStream returns Nothing when the name, prefixed with the
         ' assembly name, does not match an embedded resource.
-        objDisplayBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & strBlueSpriteFile))
+        objDisplayBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & strFilename))
 
-        objScreenBackBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & strBlueSpriteFile))
+        objScreenBackBitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & strFilename))
 
-        objStaticBackground = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & strBlueSpriteFile))
+        objStaticBackground = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & strFilename))
 
         bmpWorkConst = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".z4_Work_Const.PNG"))
 
