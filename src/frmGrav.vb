@@ -226,8 +226,8 @@ Public Class frmGrav
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-        Dim frmTemp As New frmAbout
-        frmTemp.ShowDialog()
-        frmTemp.Dispose()
+        Dim objAbout As New frmAbout
+        objAbout.ShowDialog()
+        objAbout.Dispose()
     End Sub
 End Class

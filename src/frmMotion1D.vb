@@ -571,11 +571,11 @@ Public Class frmMotion1D
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
-        Dim Frm As New frmAbout
-        Frm.ShowDialog()
+        Dim objAbout As New frmAbout
+        objAbout.ShowDialog()
         ' A form shown with ShowDialog is hidden rather than disposed when it closes, so it is
         ' disposed here.
-        Frm.Dispose()
+        objAbout.Dispose()
     End Sub
 
 End Class

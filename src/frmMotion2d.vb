@@ -1364,12 +1364,12 @@ spotendproj2:
         'None
 
         'Declare objects.
-        Dim frmAbout_temp As frmAbout
+        Dim objAbout As frmAbout
 
         'Create instance, show dialog, and dispose.
-        frmAbout_temp = New frmAbout
-        frmAbout_temp.ShowDialog()
-        frmAbout_temp.Dispose()
+        objAbout = New frmAbout
+        objAbout.ShowDialog()
+        objAbout.Dispose()
 
     End Sub
 

@@ -326,10 +326,10 @@ Public Class frmWork
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
-        Dim frm As New frmAbout
-        frm.ShowDialog()
+        Dim objAbout As New frmAbout
+        objAbout.ShowDialog()
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-        frm.Dispose()
+        objAbout.Dispose()
     End Sub
 
 End Class
