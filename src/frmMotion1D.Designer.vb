@@ -22,7 +22,7 @@ Partial Class frmMotion1D
     Friend WithEvents btnCalc As System.Windows.Forms.Button
     Friend WithEvents InputPanel1 As Microsoft.WindowsCE.Forms.InputPanel
     Friend WithEvents mnuHelpmain As System.Windows.Forms.MenuItem
-    Friend WithEvents mnHelp As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
     Friend WithEvents mnuAbout As System.Windows.Forms.MenuItem
     Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
@@ -45,7 +45,7 @@ Partial Class frmMotion1D
         Me.mnuAcc = New System.Windows.Forms.MenuItem
         Me.mnuKin = New System.Windows.Forms.MenuItem
         Me.mnuHelpmain = New System.Windows.Forms.MenuItem
-        Me.mnHelp = New System.Windows.Forms.MenuItem
+        Me.mnuHelp = New System.Windows.Forms.MenuItem
         Me.MenuItem7 = New System.Windows.Forms.MenuItem
         Me.mnuAbout = New System.Windows.Forms.MenuItem
         Me.picMain = New System.Windows.Forms.PictureBox
@@ -102,14 +102,14 @@ Partial Class frmMotion1D
         '
         'mnuHelpmain
         '
-        Me.mnuHelpmain.MenuItems.Add(Me.mnHelp)
+        Me.mnuHelpmain.MenuItems.Add(Me.mnuHelp)
         Me.mnuHelpmain.MenuItems.Add(Me.MenuItem7)
         Me.mnuHelpmain.MenuItems.Add(Me.mnuAbout)
         Me.mnuHelpmain.Text = "Help"
         '
-        'mnHelp
+        'mnuHelp
         '
-        Me.mnHelp.Text = "Help"
+        Me.mnuHelp.Text = "Help"
         '
         'MenuItem7
         '

@@ -566,7 +566,7 @@ Public Class frmMotion1D
 
     End Sub
 
-    Private Sub mnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnHelp.Click
+    Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
         ShowIEhelp()
     End Sub
 
