@@ -952,29 +952,28 @@ Public Class frmMotion2d
     Private Function DoPlotMath()
 
         'Local variables
-        Dim x1 As Double
+        Dim FlightHeight As Double
         Dim i As Integer
-        Dim A As Integer = 140
-        Dim b As Integer = 140
-        Dim ymax As Double
-        Dim MaxMinRange As Double
+        Dim PlotWidth As Integer = 140
+        Dim PlotHeight As Integer = 140
+        Dim MaxCoordinate As Double
 
         Vo = txtvo.Text
         ' Theta is whole degrees, and assigning from the text rounds any fraction.
         Theta = txttheta.Text
 
         'Determine max to scale plot.
-        ymax = 0
+        MaxCoordinate = 0
         Do
             ' This loop only sizes the flight. Time steps by i / 5, so 0.2 s per point, and the
             ' loop stops at the first step whose height is below zero. Because i is incremented
             ' after that test, it leaves one past that step. Example: Vo 50 at 45 degrees gives a
             ' height of about 0.54 m at i 36 (7.2 s) and -6.7 m at i 37, so i ends at 38.
-            x1 = (Sin(Theta * PI / 180) * Vo) * (i / 5) - 0.5 * g * ((i / 5) ^ 2)
+            FlightHeight = (Sin(Theta * PI / 180) * Vo) * (i / 5) - 0.5 * g * ((i / 5) ^ 2)
             i = i + 1
-        Loop Until x1 < 0
+        Loop Until FlightHeight < 0
 
-        'Now, use x1 to gather array of points.
+        'Now, use FlightHeight to gather array of points.
         'Declare points
         ReDim ProjectilePoints(i)
         ' ReDim ProjectilePoints(i) makes indices 0 to i, so PlotMax is both the count of steps
@@ -992,20 +991,19 @@ Public Class frmMotion2d
 
             ' X and Y share a single scale factor, so the drawn path keeps its true shape instead
             ' of being stretched to fill both axes. For angles 0 to 90 and speeds of at least 1,
-            ' either X or Y is above zero at 0.2 s, so ymax is never zero when it is divided by
-            ' below.
-            If ProjectilePoints(i).X > ymax Then ymax = ProjectilePoints(i).X
-            If ProjectilePoints(i).Y > ymax Then ymax = ProjectilePoints(i).Y
+            ' either X or Y is above zero at 0.2 s, so MaxCoordinate is never zero when it is divided
+            ' by below.
+            If ProjectilePoints(i).X > MaxCoordinate Then MaxCoordinate = ProjectilePoints(i).X
+            If ProjectilePoints(i).Y > MaxCoordinate Then MaxCoordinate = ProjectilePoints(i).Y
         Next
 
-        'Convert to screeen using ymax
-        MaxMinRange = ymax
+        'Convert to screeen using MaxCoordinate
         For i = 0 To PlotMax
-            ' The largest coordinate maps to A or b pixels, which is 140. In the 50 m/s, 45 degree
-            ' example the largest value is X at 7.6 s, about 268.7 m, so that point lands at pixX
-            ' 140.
-            ProjectilePoints(i).pixX = (ProjectilePoints(i).X / MaxMinRange) * A
-            ProjectilePoints(i).pixY = (ProjectilePoints(i).Y / MaxMinRange) * b
+            ' The largest coordinate maps to PlotWidth or PlotHeight pixels, which is 140. In the 50
+            ' m/s, 45 degree example the largest value is X at 7.6 s, about 268.7 m, so that point
+            ' lands at pixX 140.
+            ProjectilePoints(i).pixX = (ProjectilePoints(i).X / MaxCoordinate) * PlotWidth
+            ProjectilePoints(i).pixY = (ProjectilePoints(i).Y / MaxCoordinate) * PlotHeight
 
         Next
 
