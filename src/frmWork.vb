@@ -279,16 +279,16 @@ Public Class frmWork
                     Else
                         ' Math.Cos takes radians, so the angle in degrees is multiplied by pi/180.
                         ' Example: force 10, distance 2 and angle 60 give 10 * 2 * 0.5 = 10.
-                        If strWork = "" Then txtWork.Text = CDbl(strForce) * CDbl(strDistance) * Math.Cos(CDbl(strTheta) * 0.017453292519943295)
+                        If strWork = "" Then txtWork.Text = CDbl(strForce) * CDbl(strDistance) * Math.Cos(CDbl(strTheta) * (Math.PI / 180))
                         ' At 90 degrees the computed cosine is just above zero rather than zero,
                         ' so this gives a very large number instead of an error. Double division
                         ' by zero likewise gives infinity or NaN instead of throwing.
-                        If strDistance = "" Then txtDistance.Text = CDbl(strWork) / CDbl(strForce) / Math.Cos(CDbl(strTheta) * 0.017453292519943295)
-                        If strForce = "" Then txtForce.Text = CDbl(strWork) / CDbl(strDistance) / Math.Cos(CDbl(strTheta) * 0.017453292519943295)
+                        If strDistance = "" Then txtDistance.Text = CDbl(strWork) / CDbl(strForce) / Math.Cos(CDbl(strTheta) * (Math.PI / 180))
+                        If strForce = "" Then txtForce.Text = CDbl(strWork) / CDbl(strDistance) / Math.Cos(CDbl(strTheta) * (Math.PI / 180))
                         ' Acos returns radians, so dividing by pi/180 gives degrees. Example: work
                         ' 10, force 10 and distance 2 give Acos(0.5) = 60. A ratio outside -1 to 1
                         ' yields NaN, which is written into the box as text.
-                        If strTheta = "" Then txtTheta.Text = Math.Acos(CDbl(strWork) / CDbl(strForce) / CDbl(strDistance)) / 0.017453292519943295
+                        If strTheta = "" Then txtTheta.Text = Math.Acos(CDbl(strWork) / CDbl(strForce) / CDbl(strDistance)) / (Math.PI / 180)
                     End If
                 End If
 
