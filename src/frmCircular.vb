@@ -113,19 +113,19 @@ Partial Public Class frmCircular
         atrImage.SetColorKey(System.Drawing.Color.White, System.Drawing.Color.White)
 
         'Build static background and assign to bitmaps
-        objDisplayBitmap = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ("." + strImage))))
+        objDisplayBitmap = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & "." & strImage))
         ' Three bitmaps are loaded from the same resource so the display, the working layer and
         ' the untouched background are separate images. Drawing on one leaves the others
         ' unchanged.
-        objScreenBackBitmap = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ("." + strImage))))
-        objStaticBackground = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ("." + strImage))))
+        objScreenBackBitmap = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & "." & strImage))
+        objStaticBackground = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & "." & strImage))
 
         'Create a new bitmap for the sprite
-        bmpBall = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ".z3_Ball.PNG")))
-        bmpAccEq = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ".z3_acceleration_equations.PNG")))
-        bmpForceEq = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ".z3_force_equations.PNG")))
-        bmpCircleDemo = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ".z3_circle_demo.PNG")))
-        bmpDot = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream((Assembly.GetExecutingAssembly().GetName().Name + ".z_dot.PNG")))
+        bmpBall = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & ".z3_Ball.PNG"))
+        bmpAccEq = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & ".z3_acceleration_equations.PNG"))
+        bmpForceEq = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & ".z3_force_equations.PNG"))
+        bmpCircleDemo = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & ".z3_circle_demo.PNG"))
+        bmpDot = New Bitmap(Assembly.GetExecutingAssembly().GetManifestResourceStream(Assembly.GetExecutingAssembly().GetName().Name & ".z_dot.PNG"))
 
     End Function
 

@@ -98,7 +98,7 @@ Public Class frmMotion2d
         'None
 
         'Local variables
-        Dim strFilename As String = ("z_1dmotion.jpg")
+        Dim strFilename As String = "z_1dmotion.jpg"
 
         'Initializations
         atrImage = New Imaging.ImageAttributes

@@ -811,7 +811,7 @@ Public Class frmSIunits
                         Case 1
                             txtResult.Text = ((1.8 * CDbl(txtValue.Text)) + 32)
                         Case 2
-                            txtResult.Text = CStr(CDbl(txtValue.Text)) + 273.15
+                            txtResult.Text = CDbl(txtValue.Text) + 273.15
                     End Select
                 Case 1
                     Select Case intTo
@@ -825,7 +825,7 @@ Public Class frmSIunits
                 Case 2
                     Select Case intTo
                         Case 0
-                            txtResult.Text = CStr(CDbl(txtValue.Text)) - 273.15
+                            txtResult.Text = CDbl(txtValue.Text) - 273.15
                         Case 1
                             txtResult.Text = 1.8 * (CDbl(txtValue.Text) - 273.15) + 32
                         Case 2

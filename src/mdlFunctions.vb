@@ -154,8 +154,7 @@ Public Function GetLocaleInfo(ByVal Locale As Int32, _
         Dim assem As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
 
         ' Retrieves the Icon being passed by the string and converting it to an ico
-        Dim ico As System.Drawing.Icon = New System.Drawing.Icon(assem.GetManifestResourceStream(assem.GetName().Name & "." & name & ".ico"))
-        Return ico
+        Return New System.Drawing.Icon(assem.GetManifestResourceStream(assem.GetName().Name & "." & name & ".ico"))
     End Function
 
     ''' <summary>
