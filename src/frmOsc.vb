@@ -146,7 +146,6 @@ Public Class frmOsc
         objScreenBack.DrawImage(bmpBall, rctSprite, 0, 0, rctSprite.Width, rctSprite.Height, GraphicsUnit.Pixel, atrImage)
 
 
-        '<A> Second Column
         Dim dblCol2Start As Double = 155
         ' The value rows are 18 pixels apart in one column at x 155.
         objScreenBack.DrawString(Math.Round(dblPeriod, 2).ToString, myFont, BlackBrush, dblCol2Start, 160)
@@ -255,7 +254,7 @@ Public Class frmOsc
     End Sub
 
     Private Sub mnuOscMotion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOscMotion.Click
-        intScreenMode = 1 'Screen 7a - Intro to motion 
+        intScreenMode = 1
         ' The timer is stopped when the screen changes, because a tick would otherwise draw the
         ' spring over this screen.
         If Timer1.Enabled Then
@@ -272,7 +271,7 @@ Public Class frmOsc
     End Sub
 
     Private Sub mnuTypes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuTypes.Click
-        intScreenMode = 2  'Screen 7b - Types of oscillitory motion
+        intScreenMode = 2
         If Timer1.Enabled Then
             Timer1.Enabled = False
 
@@ -287,7 +286,7 @@ Public Class frmOsc
     End Sub
 
     Private Sub mnuHarmonic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHarmonic.Click
-        intScreenMode = 4 'Screen 1d - Spring Demo
+        intScreenMode = 4
         If Timer1.Enabled Then
             Timer1.Enabled = False
         End If
@@ -305,7 +304,6 @@ Public Class frmOsc
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Simple Harmonic Motion
-        '<A> SPRING
         dblPos = dblAmplitude * Math.Cos(dblAngularFreq * dblTime)
         ' Velocity is the time derivative of the position, and acceleration equals -omega^2 times
         ' the position.
@@ -357,7 +355,7 @@ Public Class frmOsc
     Private Sub picMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMain.MouseDown
 
         ' Mode 4 is set only by mnuHarmonic_Click.
-        If intScreenMode = 4 Then 'assuming you are on screen d
+        If intScreenMode = 4 Then
             ' The hit boxes are 24x24 picMain pixels, matching the buttons painted in the demo
             ' background. Start re-reads all three inputs and resets time to 0.
             If e.X >= 207 And e.X <= 230 And e.Y >= 211 And e.Y <= 234 Then 'Start Button
